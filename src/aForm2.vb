@@ -13,6 +13,23 @@ Partial Public Class aForm2
     Private Shared Function ExtractIcon(ByVal hInst As IntPtr, ByVal lpszExeFileName As String, ByVal nIconIndex As Integer) As IntPtr
     End Function
 
+#Region "GetShortPathName"
+    Declare Auto Function GetShortPathName Lib "kernel32" ( _
+    ByVal lpszLongPath As String, _
+    ByVal lpszShortPath As System.Text.StringBuilder, _
+    ByVal cchBuffer As Integer) As Integer
+#End Region
+
+    ''' <summary>
+    ''' The Windows short form of a path.
+    ''' </summary>
+    Public Function GetShortPath(ByVal LongPath As String) As String
+        ' Asked with no buffer, GetShortPathName answers the size needed, the null included.
+        Dim ShortPath As New System.Text.StringBuilder(GetShortPathName(LongPath, Nothing, 0))
+        GetShortPathName(LongPath, ShortPath, ShortPath.Capacity)
+        Return ShortPath.ToString()
+    End Function
+
 #Region "Aero Glass Form Code"
 #Region "Private Variables"
 
@@ -875,7 +892,9 @@ Partial Public Class aForm2
         GetFiles()
     End Sub
 
-    Private Sub Cover_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    ' e is taken as Object so that ProcIcons, which uses On Error Resume Next, can add this
+    ' handler to Click without the compiler wrapping it in a lambda.
+    Private Sub Cover_Click(ByVal sender As Object, ByVal e As Object)
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             On Error Resume Next
             Dim Progstart As Process

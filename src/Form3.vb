@@ -121,8 +121,9 @@ Public Class Form3
         If My.Settings.ShowHowto = True Then Form4.Show()
         If RunningUnderIDE() = False Then
             ' The form is hidden rather than closed, so Timer1 keeps polling the hotspot. With a
-            ' debugger attached it stays visible.
-            HideME()
+            ' debugger attached it stays visible. A form shown by Application.Run shows itself
+            ' after Load, so the hiding waits until then.
+            BeginInvoke(New MethodInvoker(AddressOf HideME))
         End If
     End Sub
 
@@ -186,6 +187,7 @@ Public Class Form3
         If My.Settings.DimScreen = True Then
             Application.DoEvents()
             ' The dim form is shown before aForm2 so that aForm2 ends up above it.
+            SetForm(Form1)
             Form1.Show()
         End If
 

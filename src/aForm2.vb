@@ -434,8 +434,8 @@ Partial Public Class aForm2
             TopMost = True
         End If
         ' The Fav folder must exist before Init lists files and before anything is copied into it.
-        If Not System.IO.Directory.Exists(Application.StartupPath & "\Fav") Then
-            MkDir(Application.StartupPath & "\Fav")
+        If Not System.IO.Directory.Exists(Application.StartupPath & "\fav") Then
+            MkDir(Application.StartupPath & "\fav")
         End If
         Init()
     End Sub
@@ -458,6 +458,8 @@ Partial Public Class aForm2
             ' Default CreateParams give a hidden top-level window with no parent, which receives
             ' the system-wide broadcasts listened for below.
             Dim cp As New System.Windows.Forms.CreateParams()
+            ' Mono cannot create a window whose caption is Nothing; Windows takes "" alike.
+            cp.Caption = ""
             Me.CreateHandle(cp)
         End Sub
 
@@ -1483,7 +1485,7 @@ NextFile:
         StartMenu = False
         ' FavMenu enables Delete in the context menu for this view.
         FavMenu = True
-        GetFiles(Application.StartupPath & "\Fav")
+        GetFiles(Application.StartupPath & "\fav")
     End Sub
 
 
@@ -1535,7 +1537,7 @@ NextFile:
             ' The file is deleted outright, not sent to the Recycle Bin, and the Fav view is
             ' reloaded.
             Kill(TagFile)
-            GetFiles(Application.StartupPath & "\Fav")
+            GetFiles(Application.StartupPath & "\fav")
         End If
     End Sub
 

@@ -67,6 +67,22 @@ Public Class OptionsTests
                 End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheSaveButtonShowsItsOverDownAndUpImages()
+        OnForms(Sub()
+                    Dim Save As ButtonBlue = Shown().ButtonBlue1
+                    Dim Inside As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+                    Raise(Save, "OnMouseEnter", EventArgs.Empty)
+                    Assert.Same(Save.OverImage, Save.BackgroundImage)
+                    Raise(Save, "OnMouseDown", Inside)
+                    Assert.Same(Save.DownImage, Save.BackgroundImage)
+                    Raise(Save, "OnMouseUp", Inside)
+                    Assert.Same(Save.OverImage, Save.BackgroundImage)
+                    Raise(Save, "OnMouseLeave", EventArgs.Empty)
+                    Assert.Same(Save.UpImage, Save.BackgroundImage)
+                End Sub)
+    End Sub
+
     <Theory>
     <InlineData(1)>
     <InlineData(2)>
@@ -85,7 +101,7 @@ Public Class OptionsTests
                                                            Dialog.AcceptButton.PerformClick()
                                                        End Sub)
                     Assert.Equal("tools", Choose.Text)
-                    Assert.NotNull(Choose.Image)
+                    Assert.Equal(16, Choose.Image.Width)
                     JumpPad.My.Settings.Reload()
                     Assert.Equal(Folder, JumpPad.My.Settings("CustomFolder" & Slot))
                     Dim Pad As aForm2 = Forms.aForm2

@@ -18,6 +18,11 @@ Public Class PadTests
         Return Forms.aForm2.Panel1.Controls.Cast(Of PictureBox)().Single(Function(Each_) Each_.Name = Name)
     End Function
 
+    Private Shared Sub WorldInTheStartMenuAndInFolder1()
+        Shortcut(StartMenu() & "/world.lnk", Program(Data & "/apps/world.exe"))
+        JumpPad.My.Settings.CustomFolder1 = Data & "/apps"
+    End Sub
+
     <Fact>
     Public Sub PointerInTheCornerShowsThePadTopmostOverTheDimLayer()
         OnForms(Sub()
@@ -80,7 +85,7 @@ Public Class PadTests
                     Assert.Equal("Hello App,World", Tiles())
                     Assert.Equal(Menu & "/tools/deep/hello app.lnk", Tile("Hello App").Tag)
                     Assert.Equal(New Size(32, 32), Tile("Hello App").Size)
-                    Assert.NotNull(Tile("Hello App").Image)
+                    Assert.Equal(32, Tile("Hello App").Image.Width)
                 End Sub)
     End Sub
 
@@ -154,8 +159,7 @@ Public Class PadTests
     <Fact>
     Public Sub StartMenuButtonShowsTheStartMenuAgain()
         OnForms(Sub()
-                    Shortcut(StartMenu() & "/world.lnk", Program(Data & "/apps/world.exe"))
-                    JumpPad.My.Settings.CustomFolder1 = Data & "/apps"
+                    WorldInTheStartMenuAndInFolder1()
                     Forms.aForm2.Show()
                     LeftClick(Forms.aForm2.pC1)
                     Assert.Equal("World", Tiles())
@@ -234,8 +238,7 @@ Public Class PadTests
     Public Sub WithShortPathsTheViewsStillListTheirFiles()
         OnForms(Sub()
                     JumpPad.My.Settings.UseShortPath = True
-                    Shortcut(StartMenu() & "/world.lnk", Program(Data & "/apps/world.exe"))
-                    JumpPad.My.Settings.CustomFolder1 = Data & "/apps"
+                    WorldInTheStartMenuAndInFolder1()
                     Forms.aForm2.Show()
                     Assert.EndsWith("/world.lnk", Tile("World").Tag)
                     LeftClick(Forms.aForm2.pC1)

@@ -17,6 +17,8 @@ Namespace CompanyUtils.Forms
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
             If m.Msg <> WM_MOUSEWHEEL Then Return False
+            ' The pointer is read where it stands: Mono gives this message's lParam in client
+            ' coordinates, where Windows gives screen coordinates.
             If Not _Panel.RectangleToScreen(_Panel.ClientRectangle).Contains(Control.MousePosition) Then Return False
             ' The high word of wParam is the wheel's signed delta.
             Dim Delta As Integer = CInt(m.WParam.ToInt64() << 32 >> 32) >> 16

@@ -3,7 +3,6 @@ Imports System.Reflection
 Imports System.Text
 Imports System.Threading
 
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>

@@ -437,6 +437,8 @@ Partial Public Class aForm2
         If Not System.IO.Directory.Exists(Application.StartupPath & "\fav") Then
             MkDir(Application.StartupPath & "\fav")
         End If
+        ' A PictureBox takes no drops unless told to: files dropped on the Fav button go to Fav.
+        pFaves.AllowDrop = True
         Init()
     End Sub
 #End Region 'End Region Methods

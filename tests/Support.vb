@@ -162,6 +162,30 @@ Friend Module Support
         Control.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Control, New Object() {Args})
     End Sub
 
+    ''' <summary>
+    ''' Drags a file from a window of the test's own onto Target with the X pointer, as a user
+    ''' drags one from a file manager: the button is held, the pointer moved in steps, then let go.
+    ''' </summary>
+    Public Sub DragFileOnto(ByVal Path As String, ByVal Target As Control)
+        Using Source As New Form()
+            Source.StartPosition = FormStartPosition.Manual
+            Source.Bounds = New Rectangle(Screen.PrimaryScreen.Bounds.Width - 200, Screen.PrimaryScreen.Bounds.Height - 200, 100, 100)
+            AddHandler Source.MouseDown, Sub() Source.DoDragDrop(New DataObject(DataFormats.FileDrop, New String() {Path}), DragDropEffects.Copy)
+            Source.Show()
+            ' Gives the X server time to map the window before the button goes down on it.
+            PumpUntil(Function() False, 0.3)
+            Dim From As Point = Source.PointToScreen(New Point(50, 50))
+            Dim Over As Point = Target.PointToScreen(New Point(Target.Width \ 2, Target.Height \ 2))
+            Cursor.Position = From
+            Dim Steps As New StringBuilder("mousedown 1 sleep 0.3")
+            For Part As Integer = 1 To 4
+                Steps.AppendFormat(" mousemove {0} {1} sleep 0.2", From.X + (Over.X - From.X) * Part \ 4, From.Y + (Over.Y - From.Y) * Part \ 4)
+            Next
+            Dim Drag As Process = Process.Start("xdotool", Steps.ToString() & " mouseup 1")
+            PumpUntil(Function() Drag.HasExited, 10)
+        End Using
+    End Sub
+
     Public Sub LeftClick(ByVal Control As Control)
         Raise(Control, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
     End Sub

@@ -849,8 +849,8 @@ Partial Public Class aForm2
         ' Form1 is disposed either way. With RefreshIcons the pad is disposed too; otherwise it is
         ' only hidden and keeps its tiles.
         If My.Settings.RefreshIcons Then
-            Me.Dispose()
             DeleteObject(Me.Handle)
+            Me.Dispose()
         End If
         If Not My.Settings.RefreshIcons Then
             Me.Visible = False

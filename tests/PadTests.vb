@@ -203,9 +203,10 @@ Public Class PadTests
     End Sub
 
     <Theory>
-    <InlineData(False)>
-    <InlineData(True)>
-    Public Sub CloseButtonClosesTheDimLayerAndHidesOrWithRefreshDisposesThePad(ByVal Refresh As Boolean)
+    <InlineData(False, 3)>
+    <InlineData(True, 3)>
+    <InlineData(True, 1)>
+    Public Sub CloseButtonsCloseTheDimLayerAndHideOrWithRefreshDisposeThePad(ByVal Refresh As Boolean, ByVal Close As Integer)
         OnForms(Sub()
                     JumpPad.My.Settings.RefreshIcons = Refresh
                     Dim Menu As String = StartMenu()
@@ -213,7 +214,7 @@ Public Class PadTests
                     ShowPadByHotSpot()
                     Dim Pad As aForm2 = Forms.aForm2
                     Dim Dim_ As Form1 = Forms.Form1
-                    LeftClick(Pad.PictureBox3)
+                    LeftClick(If(Close = 1, Pad.PictureBox1, Pad.PictureBox3))
                     Assert.True(Dim_.IsDisposed)
                     Assert.False(Pad.Visible)
                     Assert.Equal(Refresh, Pad.IsDisposed)

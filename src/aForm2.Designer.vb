@@ -9,6 +9,12 @@ Partial Public Class aForm2
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing AndAlso filter IsNot Nothing Then
+                Application.RemoveMessageFilter(filter)
+                Dim frm As Form = Owner
+                Owner = Nothing
+                frm.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

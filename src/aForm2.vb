@@ -747,8 +747,9 @@ Partial Public Class aForm2
     Private Sub AeroForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         '-------------------------Create New Form To Add AlwaysOntop Property -------------------------
         Me.ShowInTaskbar = False
-        ' Runs on every activation, so each one makes another hidden owner form and adds another
-        ' message filter. None are removed here.
+        ' The hidden owner and the message filter are made on the first activation only; Dispose
+        ' removes them with the pad.
+        If filter IsNot Nothing Then Exit Sub
         Dim frm As New Form
         frm.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
         frm.ShowInTaskbar = False

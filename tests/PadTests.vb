@@ -254,13 +254,23 @@ Public Class PadTests
                         File.WriteAllText(Data & "/file" & Number & ".txt", "")
                     Next
                     JumpPad.My.Settings.CustomFolder1 = Data
+                    JumpPad.My.Settings.RefreshIcons = True
                     Forms.aForm2.Show()
                     Raise(Forms.aForm2, "OnActivated", EventArgs.Empty)
+                    Dim Owner As Form = Forms.aForm2.Owner
+                    Raise(Forms.aForm2, "OnActivated", EventArgs.Empty)
+                    Assert.Same(Owner, Forms.aForm2.Owner)
                     LeftClick(Forms.aForm2.pC1)
                     Dim Panel As Panel = Forms.aForm2.Panel1
                     Cursor.Position = Panel.PointToScreen(New Point(Panel.Width \ 2, Panel.Height \ 2))
                     Process.Start("xdotool", "click 5").WaitForExit()
                     Assert.True(PumpUntil(Function() Panel.AutoScrollPosition.Y = -120))
+                    ' The pad that the close button disposes takes its filter along: a wheel turn
+                    ' over the next pad must not reach it.
+                    LeftClick(Forms.aForm2.PictureBox3)
+                    Forms.aForm2.Show()
+                    Process.Start("xdotool", "click 5").WaitForExit()
+                    PumpUntil(Function() False, 0.3)
                 End Sub)
     End Sub
 

@@ -345,8 +345,8 @@ Public Class Form3
 
     Private Sub ChooseFolder(ByVal Button As System.Windows.Forms.Button)
         ' fbd is shared by all six folder buttons, so SelectedPath starts at the last folder
-        ' chosen for any of them.
-        fbd.ShowDialog()
+        ' chosen for any of them. A cancelled dialog leaves the button and its Tag as they are.
+        If fbd.ShowDialog() <> DialogResult.OK Then Exit Sub
         Button.Tag = fbd.SelectedPath
         ' For a folder this gives its last path part: "C:\Work\Tools" shows "Tools", and
         ' "C:\my.files" shows "my". A drive root such as "C:\" gives an empty caption.
@@ -398,16 +398,22 @@ Public Class Form3
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Button1.Text = "Choose Folder"
         Button1.Image = Nothing
+        Button1.Tag = ""
         Button2.Text = "Choose Folder"
         Button2.Image = Nothing
+        Button2.Tag = ""
         Button3.Text = "Choose Folder"
         Button3.Image = Nothing
+        Button3.Tag = ""
         Button4.Text = "Choose Folder"
         Button4.Image = Nothing
+        Button4.Tag = ""
         Button5.Text = "Choose Folder"
         Button5.Image = Nothing
+        Button5.Tag = ""
         Button6.Text = "Choose Folder"
         Button6.Image = Nothing
+        Button6.Tag = ""
         My.Settings.CustomFolder1 = ""
         My.Settings.CustomFolder2 = ""
         My.Settings.CustomFolder3 = ""

@@ -108,6 +108,8 @@ Public Class OptionsTests
                     Pad.Show()
                     Assert.Equal(Folder, {Pad.pC1, Pad.pC2, Pad.pC3, Pad.pC4, Pad.pC5, Pad.pC6}(Slot - 1).Tag)
                     LeftClick(Options.Button7)
+                    ' A cancelled dialog stores no folder, not even the one chosen before the reset.
+                    Answering(Sub() LeftClick(Choose), Sub(Dialog) Dialog.CancelButton.PerformClick())
                     Assert.Equal("Choose Folder", Choose.Text)
                     JumpPad.My.Settings.Reload()
                     Assert.Equal("", JumpPad.My.Settings("CustomFolder" & Slot))

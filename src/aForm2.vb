@@ -308,6 +308,7 @@ Partial Public Class aForm2
     Public Sub DrawTextGlow(ByVal Graphics As Graphics, ByVal text As String, ByVal fnt As Font, ByVal bounds As Rectangle, ByVal Clr As Color, ByVal flags As TextFormatFlags)
         Dim dibm As IntPtr = IntPtr.Zero
         Dim hOld As IntPtr = IntPtr.Zero
+        Dim hbm As IntPtr = IntPtr.Zero
         Dim hdcDest As IntPtr = Graphics.GetHdc()
         Dim memdc As IntPtr = AeroAPIs.CreateCompatibleDC(hdcDest)
         Dim dib As New AeroAPIs.BITMAPINFO()
@@ -321,7 +322,8 @@ Partial Public Class aForm2
 
         Try
             ' The active-caption theme handle supplies the glow style. This constructor throws
-            ' when visual styles are off, and the Catch below absorbs that.
+            ' when visual styles are off; the Catch below absorbs that, and Finally still frees
+            ' the DC, the font and the Graphics' hdc.
             Dim renderer As New System.Windows.Forms.VisualStyles.VisualStyleRenderer(System.Windows.Forms.VisualStyles.VisualStyleElement.Window.Caption.Active)
 
             dib.bmiHeader.biSize = Marshal.SizeOf(dib.bmiHeader)
@@ -334,7 +336,7 @@ Partial Public Class aForm2
 
             ' Usage 0 is DIB_RGB_COLORS, and no bits pointer is requested; GDI draws into the
             ' section directly.
-            Dim hbm As IntPtr = AeroAPIs.CreateDIBSection(hdcDest, dib, 0, 0, IntPtr.Zero, 0)
+            hbm = AeroAPIs.CreateDIBSection(hdcDest, dib, 0, 0, IntPtr.Zero, 0)
             dibm = AeroAPIs.SelectObject(memdc, hbm)
             hOld = AeroAPIs.SelectObject(memdc, hFont)
 
@@ -358,7 +360,8 @@ Partial Public Class aForm2
                             textOpts)
 
             Dim blt As Boolean = AeroAPIs.BitBlt(hdcDest, rcDest.Left, rcDest.Top, rcDest.Right - rcDest.Left, rcDest.Bottom - rcDest.Top, memdc, 0, 0, AeroAPIs.SRCCOPY)
-
+        Catch e As Exception
+        Finally
             ' The old font and bitmap must be selected back before the DC, font and bitmap are
             ' deleted. GDI objects still selected into a DC can't be freed.
             AeroAPIs.SelectObject(memdc, hOld)
@@ -368,7 +371,6 @@ Partial Public Class aForm2
             AeroAPIs.DeleteObject(hbm)
 
             Graphics.ReleaseHdc(hdcDest)
-        Catch e As Exception
         End Try
     End Sub
 

@@ -42,6 +42,7 @@ Public Class Form3
         With RegKey
             RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             RegKey.SetValue(ApplicationName, ApplicationPath)
+            RegKey.Close()
             MsgBox(Application.ProductName & " has been set to run on Windows Startup.", MsgBoxStyle.OkOnly, Application.ProductName)
         End With
     End Sub
@@ -52,6 +53,7 @@ Public Class Form3
             RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             ' Passing False means no exception is thrown when the value does not exist.
             RegKey.DeleteValue(ApplicationName, False)
+            RegKey.Close()
             MsgBox(Application.ProductName & " has been removed from Windows Startup.", MsgBoxStyle.OkOnly, Application.ProductName)
         End With
     End Sub
@@ -60,7 +62,8 @@ Public Class Form3
         ' Avoid showin form in taskbar
         ShowInTaskbar = False
         ' Owning this form by a FixedToolWindow form with no taskbar button keeps it out of the
-        ' taskbar. A new owner is created on each activation.
+        ' taskbar. The owner is created on the first activation only.
+        If Owner IsNot Nothing Then Exit Sub
         Dim parentForm As New Form()
         parentForm.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
         parentForm.ShowInTaskbar = False

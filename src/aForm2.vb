@@ -1287,9 +1287,9 @@ Partial Public Class aForm2
                         .BackgroundImageLayout = ImageLayout.Stretch
 
                         .Image = ico.ToBitmap
-                        ico = Nothing
                         DeleteObject(ico.Handle)
                         ico.Dispose()
+                        ico = Nothing
                         GC.Collect()
 
                     Else

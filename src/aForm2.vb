@@ -403,7 +403,7 @@ Partial Public Class aForm2
             _TextDrawAlign = value
         End Set
     End Property
-    Private Sub Parent_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub AeroForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If AeroEnabled = False Then Exit Sub
         ' Each label is hidden and its text drawn with glow at its Bounds. Bounds are in the
         ' parent's coordinates, which match the form's only for labels placed directly on the
@@ -767,7 +767,7 @@ Partial Public Class aForm2
     ''' <param name="sender">Object</param>
     ''' <param name="e">EventArgs</param>
     ''' <remarks></remarks>
-    Private Sub FrmHyperGrahic_AeroEffectDisabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.AeroEffectDisabled
+    Private Sub AeroForm_AeroEffectDisabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.AeroEffectDisabled
         If Me.DesignMode = True Then
             Exit Sub
         End If
@@ -782,7 +782,7 @@ Partial Public Class aForm2
     ''' <param name="sender">Object</param>
     ''' <param name="e">EventArgs</param>
     ''' <remarks></remarks>
-    Private Sub FrmHyperGrahic_AeroEffectEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.AeroEffectEnabled
+    Private Sub AeroForm_AeroEffectEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.AeroEffectEnabled
         If Me.DesignMode = True Then
             Exit Sub
         End If

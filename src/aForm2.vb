@@ -456,7 +456,7 @@ Partial Public Class aForm2
         Inherits System.Windows.Forms.NativeWindow
 #Region "Constructor"
         ''' <summary>
-        ''' CreateHandle called here to catch the SystemColorChange message
+        ''' CreateHandle called here to catch the DWM messages
         ''' </summary>
         Public Sub New()
             ' Default CreateParams give a hidden top-level window with no parent, which receives
@@ -473,9 +473,9 @@ Partial Public Class aForm2
         Public Delegate Sub MessageArrivedEventHandler(sender As Object, e As EventArgs)
 
         ''' <summary>
-        ''' Flagged when Windows os has send SystemColorChange to us
+        ''' Sent when desktop composition is turned on or off.
         ''' </summary>
-        Private Const WM_SYSCOLORCHANGE As Integer = &H31E
+        Private Const WM_DWMCOMPOSITIONCHANGED As Integer = &H31E
 
         Private Const WM_DWMNCRENDERINGCHANGED As Integer = &H31F
 
@@ -493,7 +493,7 @@ Partial Public Class aForm2
             ' &H31E and &H31F are the DWM notices for composition and non-client rendering
             ' changes; either makes the form re-check AeroEnabled. &H320 is sent when the
             ' colorization colour changes.
-            If m.Msg = WM_SYSCOLORCHANGE Or m.Msg = WM_DWMNCRENDERINGCHANGED Then
+            If m.Msg = WM_DWMCOMPOSITIONCHANGED Or m.Msg = WM_DWMNCRENDERINGCHANGED Then
                 RaiseEvent MessageArrived(Me, New EventArgs())
             End If
 
@@ -534,8 +534,6 @@ Partial Public Class aForm2
             Public Delegate Sub MessageArrivedEventHandler(sender As Object, e As EventArgs)
 
             Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-                ' Inside AeroAPIs this name resolves to AeroAPIs.WM_SYSCOLORCHANGE (21), not to
-                ' the outer HookWindow's &H31E.
                 If m.Msg = WM_SYSCOLORCHANGE Then
                     RaiseEvent MessageArrived(Me, New EventArgs())
                 End If

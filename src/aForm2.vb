@@ -258,8 +258,7 @@ Partial Public Class aForm2
         margins.Right = -1
         margins.Top = -1
         margins.Bottom = -1
-        Dim hwnd As IntPtr = Me.Handle
-        Dim hr As Integer = AeroAPIs.DwmExtendFrameIntoClientArea(hwnd, margins)
+        AeroAPIs.DwmExtendFrameIntoClientArea(Me.Handle, margins)
         ' DWM shows glass where the client area is painted black, so black is needed for the
         ' effect.
         BackColor = Color.Black
@@ -290,8 +289,7 @@ Partial Public Class aForm2
         margins.Right = (Parent.Right - rect.Right) + InValue
         margins.Top = rect.Top - Parent.Top + InValue
         margins.Bottom = (Parent.Bottom - rect.Bottom) + InValue
-        Dim hwnd As IntPtr = Me.Handle
-        Dim hr As Integer = AeroAPIs.DwmExtendFrameIntoClientArea(hwnd, margins)
+        AeroAPIs.DwmExtendFrameIntoClientArea(Me.Handle, margins)
         Me.BackColor = Color.Black
     End Sub
 
@@ -306,8 +304,8 @@ Partial Public Class aForm2
     ''' <param name="flags">TextFormatFlags</param>
     ''' <remarks></remarks>
     Public Sub DrawTextGlow(ByVal Graphics As Graphics, ByVal text As String, ByVal fnt As Font, ByVal bounds As Rectangle, ByVal Clr As Color, ByVal flags As TextFormatFlags)
-        Dim dibm As IntPtr = IntPtr.Zero
-        Dim hOld As IntPtr = IntPtr.Zero
+        Dim hOldBitmap As IntPtr = IntPtr.Zero
+        Dim hOldFont As IntPtr = IntPtr.Zero
         Dim hbm As IntPtr = IntPtr.Zero
         Dim hdcDest As IntPtr = Graphics.GetHdc()
         Dim memdc As IntPtr = AeroAPIs.CreateCompatibleDC(hdcDest)
@@ -337,8 +335,8 @@ Partial Public Class aForm2
             ' Usage 0 is DIB_RGB_COLORS, and no bits pointer is requested; GDI draws into the
             ' section directly.
             hbm = AeroAPIs.CreateDIBSection(hdcDest, dib, 0, 0, IntPtr.Zero, 0)
-            dibm = AeroAPIs.SelectObject(memdc, hbm)
-            hOld = AeroAPIs.SelectObject(memdc, hFont)
+            hOldBitmap = AeroAPIs.SelectObject(memdc, hbm)
+            hOldFont = AeroAPIs.SelectObject(memdc, hFont)
 
             Dim textOpts As New AeroAPIs.S_DTTOPTS()
             textOpts.dwSize = Marshal.SizeOf(textOpts)
@@ -349,7 +347,7 @@ Partial Public Class aForm2
 
             ' Length -1 means the whole string. rcPaint spans the bitmap, so with the default
             ' centred flags the text lands in its middle.
-            Dim hr As Integer = AeroAPIs.DrawThemeTextEx(renderer.Handle, _
+            AeroAPIs.DrawThemeTextEx(renderer.Handle, _
                             memdc, _
                             0, _
                             0, _
@@ -359,13 +357,13 @@ Partial Public Class aForm2
                             rcPaint, _
                             textOpts)
 
-            Dim blt As Boolean = AeroAPIs.BitBlt(hdcDest, rcDest.Left, rcDest.Top, rcDest.Right - rcDest.Left, rcDest.Bottom - rcDest.Top, memdc, 0, 0, AeroAPIs.SRCCOPY)
+            AeroAPIs.BitBlt(hdcDest, rcDest.Left, rcDest.Top, rcDest.Right - rcDest.Left, rcDest.Bottom - rcDest.Top, memdc, 0, 0, AeroAPIs.SRCCOPY)
         Catch e As Exception
         Finally
             ' The old font and bitmap must be selected back before the DC, font and bitmap are
             ' deleted. GDI objects still selected into a DC can't be freed.
-            AeroAPIs.SelectObject(memdc, hOld)
-            AeroAPIs.SelectObject(memdc, dibm)
+            AeroAPIs.SelectObject(memdc, hOldFont)
+            AeroAPIs.SelectObject(memdc, hOldBitmap)
             AeroAPIs.DeleteDC(memdc)
             AeroAPIs.DeleteObject(hFont)
             AeroAPIs.DeleteObject(hbm)

@@ -136,7 +136,7 @@ Partial Public Class aForm2
             ' The registry returns the DWORD as a signed Integer, or else the default string.
             ' Either is read as a decimal number and used as ARGB. 0x80FF0000 comes back as
             ' -2130771968 and gives alpha 128, red 255. The default gives transparent black.
-            Dim ColorInt As Integer = Convert.ToInt32(CStr(CLng(ColorValue.ToString())), 10)
+            Dim ColorInt As Integer = CInt(ColorValue)
             Return Color.FromArgb(ColorInt)
         End Get
     End Property
@@ -208,7 +208,7 @@ Partial Public Class aForm2
 
     Private Sub WindowListener_ColorChanged() Handles WindowListener.ColorChanged
         Dim ColorValue As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\DWM", "ColorizationColor", "00000000")
-        Dim ColorInt As Integer = Convert.ToInt32(CStr(CLng(ColorValue.ToString())), 10)
+        Dim ColorInt As Integer = CInt(ColorValue)
         Dim NewColor As Color = Color.FromArgb(ColorInt)
 
         Dim Opaque As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\DWM", "ColorizationOpaqueBlend", "00000001")

@@ -999,7 +999,6 @@ Partial Public Class aForm2
             ' Entries are lower-cased, so the duplicate check and the later ".lnk" and ".exe"
             ' substring tests ignore case.
             Dim tmp2 As String = LCase(System.IO.Path.GetFileNameWithoutExtension(tmp))
-            tmp2 = LCase(tmp2)
             tmp = LCase(tmp)
             ' Only entries whose target file exists are listed. Shortcuts pointing at folders or
             ' at missing files drop out here.
@@ -1050,11 +1049,10 @@ Partial Public Class aForm2
         ' Any path containing ".lnk" anywhere, not only at the end, is read as a shortcut.
         If InStr(tmp, ".lnk") Then
             Dim shell As New Shell32.Shell
-            Dim folder As Object = tmp
             ' CreateShortcut on an existing .lnk loads its settings; nothing is saved, since Save
             ' is never called. TargetPath is the file it points at.
             With CreateObject("WScript.Shell")
-                Dim shorty As Object = .CreateShortcut(folder)
+                Dim shorty As Object = .CreateShortcut(tmp)
                 tmp = shorty.TargetPath
             End With
         End If
@@ -1076,9 +1074,8 @@ Partial Public Class aForm2
         ' Returns Nothing when the path has no ".lnk"; ProcIcons calls this only for shortcuts.
         If InStr(tmp, ".lnk") Then
             Dim shell As New Shell32.Shell
-            Dim folder As Object = tmp
             With CreateObject("WScript.Shell")
-                Dim shorty As Object = .CreateShortcut(folder)
+                Dim shorty As Object = .CreateShortcut(tmp)
                 tmp = shorty.WorkingDirectory
             End With
             GetWorkingDir = tmp
@@ -1097,9 +1094,8 @@ Partial Public Class aForm2
         ' Returns Nothing when the path has no ".lnk".
         If InStr(tmp, ".lnk") Then
             Dim shell As New Shell32.Shell
-            Dim folder As Object = tmp
             With CreateObject("WScript.Shell")
-                Dim shorty As Object = .CreateShortcut(folder)
+                Dim shorty As Object = .CreateShortcut(tmp)
                 tmp = shorty.TargetPath
             End With
             GetLinkApp = tmp
@@ -1119,9 +1115,8 @@ Partial Public Class aForm2
         ' Returns Nothing when the path has no ".lnk".
         If InStr(tmp, ".lnk") Then
             Dim shell As New Shell32.Shell
-            Dim folder As Object = tmp
             With CreateObject("WScript.Shell")
-                Dim shorty As Object = .CreateShortcut(folder)
+                Dim shorty As Object = .CreateShortcut(tmp)
                 tmp = shorty.Description
             End With
             GetLinkDiscription = tmp
@@ -1138,14 +1133,12 @@ Partial Public Class aForm2
     Public Sub ProcIcons()
 
         Dim TMP1, tmp2, newname As String
-        Dim TileR As Integer = 8
         Dim TR As Integer
 
-        Dim width As Integer
+        Dim tileLeft As Integer
         Dim col As Integer
-        Dim xpos As Integer
         Dim row As Integer
-        Dim ypos As Integer
+        Dim cellRight As Integer
         Dim COUNTER As Integer = 0
         col = 0
         Dim TmpFile As String
@@ -1158,7 +1151,6 @@ Partial Public Class aForm2
         ProgressBar1.Maximum = ListBox1.Items.Count - 1
         For i = 0 To ListBox1.Items.Count - 1
 
-            Dim tmpIcon As String
             Dim isImage As Boolean
             Dim isErr As Boolean
 
@@ -1172,24 +1164,22 @@ Partial Public Class aForm2
                 .Width = TileSize
                 .Height = .Width
             End With
-            ' Each tile takes a square cell twice TileSize wide. width holds this tile's left edge
-            ' and ypos the right edge of its cell. With TileSize 48 and Panel1 475 wide, col 4
-            ' gives 384 and 480, so the fifth tile wraps and four tiles fit per row. At TileSize
-            ' 32, seven fit.
-            width = (TileSize + TileSize) * col
-            ypos = width + TileSize + TileSize
+            ' Each tile takes a square cell twice TileSize wide. With TileSize 48 and Panel1 475
+            ' wide, col 4 gives tileLeft 384 and cellRight 480, so the fifth tile wraps and four
+            ' tiles fit per row. At TileSize 32, seven fit.
+            tileLeft = (TileSize + TileSize) * col
+            cellRight = tileLeft + TileSize + TileSize
 
             ' On wrap, row moves down one cell (2 * TileSize) and the tile goes to the left edge.
             ' col then counts up from 0 again at the increment below.
-            If ypos > Panel1.Width Then
+            If cellRight > Panel1.Width Then
                 col = 0
-                xpos = TileSize + TileSize
-                row = row + xpos
+                row = row + TileSize + TileSize
             End If
             If col = 0 Then
                 ShortFile.Left = 0
             Else
-                ShortFile.Left = width
+                ShortFile.Left = tileLeft
             End If
             If row <= 0 Then
                 row = 0
@@ -1260,7 +1250,6 @@ Partial Public Class aForm2
                     newname = UpperCase(Path.GetFileNameWithoutExtension(TmpFile))
                 End If
                 ShortFile.SizeMode = PictureBoxSizeMode.StretchImage
-                Dim ext As String = System.IO.Path.GetFileNameWithoutExtension(TmpFile)
                 isImage = False
                 With ShortFile
                     ' Picture files show themselves, zoomed, in place of an icon. The test is a

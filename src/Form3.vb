@@ -115,10 +115,10 @@ Public Class Form3
         CheckBox5.Checked = My.Settings.CustomTileSize
         TextBox1.Text = My.Settings.CustomTile
 
-        ' 0 And anything is 0, so this line always unchecks the box when the stored size is 0.
-        ' Unchecking raises CheckBox5_CheckedChanged, which saves CustomTileSize as False.
+        ' A stored size of 0 unchecks the box. Unchecking raises CheckBox5_CheckedChanged, which
+        ' saves CustomTileSize as False.
         If My.Settings.CustomTile = 0 Then
-            CheckBox5.Checked = 0 And (Not My.Settings.CustomTileSize)
+            CheckBox5.Checked = False
         End If
 
         If My.Settings.ShowHowto = True Then Form4.Show()
